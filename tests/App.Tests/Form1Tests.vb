@@ -32,9 +32,13 @@ Public Class Form1Tests
     End Function
 
     ' The fill of each slot, 1 to 140: the commonest pixel of its swatch.
+    Private Shared Function Fills(bmp As Bitmap) As Integer()
+        Return Enumerable.Range(1, 140).Select(Function(i) Swatch(bmp, i).GroupBy(Function(p) p).OrderByDescending(Function(g) g.Count()).First().Key).ToArray()
+    End Function
+
     Private Shared Function Grid(ParamArray buttons As String()) As Integer()
         Using bmp = Drawn(buttons)
-            Return Enumerable.Range(1, 140).Select(Function(i) Swatch(bmp, i).GroupBy(Function(p) p).OrderByDescending(Function(g) g.Count()).First().Key).ToArray()
+            Return Fills(bmp)
         End Using
     End Function
 
@@ -52,11 +56,11 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Open_ShowsSwatchesInNameOrderWithNameAndHex()
-        Dim opened = Grid()
-        Assert.Equal(Color.AliceBlue.ToArgb(), opened(0))
-        Assert.Equal(Color.DarkTurquoise.ToArgb(), opened(35))
-        Assert.Equal(Color.YellowGreen.ToArgb(), opened(139))
         Using bmp = Drawn()
+            Dim opened = Fills(bmp)
+            Assert.Equal(Color.AliceBlue.ToArgb(), opened(0))
+            Assert.Equal(Color.DarkTurquoise.ToArgb(), opened(35))
+            Assert.Equal(Color.YellowGreen.ToArgb(), opened(139))
             ' Black is slot 8: its name at the left and its hex code at the right are drawn in white.
             Assert.Contains(Color.White.ToArgb(), Swatch(bmp, 8, 0, 60))
             Assert.Contains(Color.White.ToArgb(), Swatch(bmp, 8, 132, 60))
@@ -88,10 +92,10 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Text_IsWhiteBelowBrightnessPoint55AndBlackAbove()
-        Dim opened = Grid()
-        Dim gray = Array.IndexOf(opened, Color.Gray.ToArgb()) + 1
-        Dim silver = Array.IndexOf(opened, Color.Silver.ToArgb()) + 1
         Using bmp = Drawn()
+            Dim opened = Fills(bmp)
+            Dim gray = Array.IndexOf(opened, Color.Gray.ToArgb()) + 1
+            Dim silver = Array.IndexOf(opened, Color.Silver.ToArgb()) + 1
             Assert.Contains(Color.White.ToArgb(), Swatch(bmp, gray))
             Assert.DoesNotContain(Color.Black.ToArgb(), Swatch(bmp, gray))
             Assert.Contains(Color.Black.ToArgb(), Swatch(bmp, silver))
