@@ -21,6 +21,10 @@ namespace WindowsApplication1
 		private Button _btnColourDialogue;
 		private Button _btnScreenPick;
 		private Timer _Timer1;
+		/// <summary>
+		/// Set once a screen pick has sampled a pixel, so the release that follows ends the pick.
+		/// </summary>
+		private bool _ScreenPicked;
 
 		public const string strVersionNumber = "Colour Picker v1.0";
 		public frmMain()
@@ -443,9 +447,10 @@ namespace WindowsApplication1
 			Brush strokeColor = new SolidBrush(Color.FromName(cmbWebSafeColours.Items[e.Index].ToString()));
 
 			// Stroke The Image
-			e.Graphics.DrawRectangle(new Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5);
+			e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5);
 			// Inset by one pixel so the fill sits inside the black border drawn above.
 			e.Graphics.FillRectangle(strokeColor, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6);
+			strokeColor.Dispose();
 			// The text x of 35 is absolute rather than offset from Bounds.Left. It clears the
 			// 30-pixel swatch only because rows start at the left edge.
 			e.Graphics.DrawString(cmbWebSafeColours.Items[e.Index].ToString(), cmbWebSafeColours.Font, Brushes.Black, 35, e.Bounds.Top + 2);
@@ -461,8 +466,9 @@ namespace WindowsApplication1
 			Brush strokeColor = new SolidBrush(Color.FromName(cmbSystemColours.Items[e.Index].ToString()));
 
 			// Stroke The Image
-			e.Graphics.DrawRectangle(new Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5);
+			e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5);
 			e.Graphics.FillRectangle(strokeColor, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6);
+			strokeColor.Dispose();
 			e.Graphics.DrawString(cmbSystemColours.Items[e.Index].ToString(), cmbSystemColours.Font, Brushes.Black, 35, e.Bounds.Top + 2);
 		}
 
@@ -589,7 +595,8 @@ namespace WindowsApplication1
 		{
 			// Control.MouseButtons reads the global button state, so a left press anywhere on
 			// screen counts. A press is only seen if it is still held at a tick, and each tick
-			// that finds it held samples the pixel again.
+			// that finds it held samples the pixel again. The first tick after its release ends
+			// the pick.
 			if (Control.MouseButtons == MouseButtons.Left)
 			{
 				Bitmap bmScreen = default(Bitmap);
@@ -611,6 +618,13 @@ namespace WindowsApplication1
 
 				// Paint The Colors
 				FillColourDetails(col);
+				_ScreenPicked = true;
+			}
+			else if (_ScreenPicked)
+			{
+				_ScreenPicked = false;
+				Timer1.Stop();
+				TopMost = false;
 			}
 		}
 	}

@@ -1,5 +1,8 @@
+using System;
+using System.Diagnostics;
 using System.Drawing;
 using System.Linq;
+using System.Threading;
 using System.Windows.Forms;
 using WindowsApplication1;
 using Xunit;
@@ -19,6 +22,23 @@ public class frmMainTests
 	}
 
 	static string Text(Form form, string box) => form.Controls.Find(box, true)[0].Text;
+
+	// Lets the form handle its messages and timer ticks for the given time.
+	static void Pump(int ms)
+	{
+		for (var end = DateTime.Now.AddMilliseconds(ms); DateTime.Now < end; Thread.Sleep(10))
+			Application.DoEvents();
+	}
+
+	// Presses and releases the left mouse button at a screen point, as a user does.
+	static void Press(Point at)
+	{
+		foreach (var args in new[] { $"mousemove {at.X} {at.Y} mousedown 1", "mouseup 1" })
+		{
+			Process.Start(new ProcessStartInfo("xdotool", args) { UseShellExecute = false }).WaitForExit();
+			Pump(300);
+		}
+	}
 
 	[Fact]
 	public void Open_SetsCaptionAndListsOnlyNamedColours()
@@ -71,6 +91,28 @@ public class frmMainTests
 		{
 			Assert.Equal("FromArgb(0,255,255,255)", Text(form, "txtARGB"));
 			Assert.Equal("#FFFFFF", Text(form, "txtHex"));
+		}
+	}
+
+	[Fact]
+	public void PickFromScreen_TakesThePixelUnderOnePressThenStops()
+	{
+		using (var form = new frmMain())
+		{
+			form.Show();
+			Pump(300);
+			((Button)form.Controls.Find("btnScreenPick", true)[0]).PerformClick();
+			// A bare spot of the form, between its two group boxes.
+			var spot = form.PointToScreen(new Point(230, 100));
+			Press(spot);
+			var c = form.BackColor;
+			Assert.Equal($"RGB({c.R},{c.G},{c.B})", Text(form, "txtRGB"));
+			Assert.False(form.TopMost);
+			// A colour picked after the pick is not overwritten by a later press.
+			var combo = (ComboBox)form.Controls.Find("cmbWebSafeColours", true)[0];
+			combo.SelectedIndex = combo.Items.IndexOf("Orange");
+			Press(spot);
+			Assert.Equal("Orange", Text(form, "txtKnownColour"));
 		}
 	}
 }
