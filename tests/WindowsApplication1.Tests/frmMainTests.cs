@@ -16,9 +16,14 @@ public class frmMainTests
 	{
 		var form = new frmMain();
 		form.Show();
+		Choose(form, list, colour);
+		return form;
+	}
+
+	static void Choose(Form form, string list, string colour)
+	{
 		var combo = (ComboBox)form.Controls.Find(list, true)[0];
 		combo.SelectedIndex = combo.Items.IndexOf(colour);
-		return form;
 	}
 
 	static string Text(Form form, string box) => form.Controls.Find(box, true)[0].Text;
@@ -109,8 +114,7 @@ public class frmMainTests
 			Assert.Equal($"RGB({c.R},{c.G},{c.B})", Text(form, "txtRGB"));
 			Assert.False(form.TopMost);
 			// A colour picked after the pick is not overwritten by a later press.
-			var combo = (ComboBox)form.Controls.Find("cmbWebSafeColours", true)[0];
-			combo.SelectedIndex = combo.Items.IndexOf("Orange");
+			Choose(form, "cmbWebSafeColours", "Orange");
 			Press(spot);
 			Assert.Equal("Orange", Text(form, "txtKnownColour"));
 		}
