@@ -21,7 +21,7 @@ Public Class Form1
     Dim panelwidth As Integer = 192
     Dim panelheight As Integer = 18
     Dim space As Integer = 0
-    Dim fnt1 As New Font("Ariel", 10)
+    Dim fnt1 As New Font("Arial", 10)
     Dim fnt2 As New Font("Lucida Sans Typewriter", 10)
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
