@@ -307,20 +307,16 @@ namespace WindowsApplication1
 				// When the control is replaced, handlers move from the old instance to the new
 				// one. InitializeComponent assigns through this setter, and that is how the events
 				// first get attached.
-				EventHandler value2 = cmbWebSafeColours_SelectedIndexChanged;
-				DrawItemEventHandler value3 = cmbWebSafeColours_DrawItem;
-				bool argold3 = _cmbWebSafeColours != null;
-				if (argold3)
+				if (_cmbWebSafeColours != null)
 				{
-					_cmbWebSafeColours.SelectedIndexChanged -= value2;
-					_cmbWebSafeColours.DrawItem -= value3;
+					_cmbWebSafeColours.SelectedIndexChanged -= cmbWebSafeColours_SelectedIndexChanged;
+					_cmbWebSafeColours.DrawItem -= cmbWebSafeColours_DrawItem;
 				}
 				_cmbWebSafeColours = value;
-				argold3 = _cmbWebSafeColours != null;
-				if (argold3)
+				if (_cmbWebSafeColours != null)
 				{
-					_cmbWebSafeColours.SelectedIndexChanged += value2;
-					_cmbWebSafeColours.DrawItem += value3;
+					_cmbWebSafeColours.SelectedIndexChanged += cmbWebSafeColours_SelectedIndexChanged;
+					_cmbWebSafeColours.DrawItem += cmbWebSafeColours_DrawItem;
 				}
 			}
 		}
@@ -328,20 +324,16 @@ namespace WindowsApplication1
 			get { return _cmbSystemColours; }
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				DrawItemEventHandler value2 = cmbSystemColours_DrawItem;
-				EventHandler value3 = cmbSystemColours_SelectedIndexChanged;
-				bool argold3 = _cmbSystemColours != null;
-				if (argold3)
+				if (_cmbSystemColours != null)
 				{
-					_cmbSystemColours.DrawItem -= value2;
-					_cmbSystemColours.SelectedIndexChanged -= value3;
+					_cmbSystemColours.DrawItem -= cmbSystemColours_DrawItem;
+					_cmbSystemColours.SelectedIndexChanged -= cmbSystemColours_SelectedIndexChanged;
 				}
 				_cmbSystemColours = value;
-				argold3 = _cmbSystemColours != null;
-				if (argold3)
+				if (_cmbSystemColours != null)
 				{
-					_cmbSystemColours.DrawItem += value2;
-					_cmbSystemColours.SelectedIndexChanged += value3;
+					_cmbSystemColours.DrawItem += cmbSystemColours_DrawItem;
+					_cmbSystemColours.SelectedIndexChanged += cmbSystemColours_SelectedIndexChanged;
 				}
 			}
 		}
@@ -360,14 +352,11 @@ namespace WindowsApplication1
 			get { return _btnColourDialogue; }
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler value2 = btnColourDialogue_Click;
-				bool argold3 = _btnColourDialogue != null;
-				if (argold3)
-					_btnColourDialogue.Click -= value2;
+				if (_btnColourDialogue != null)
+					_btnColourDialogue.Click -= btnColourDialogue_Click;
 				_btnColourDialogue = value;
-				argold3 = _btnColourDialogue != null;
-				if (argold3)
-					_btnColourDialogue.Click += value2;
+				if (_btnColourDialogue != null)
+					_btnColourDialogue.Click += btnColourDialogue_Click;
 			}
 		}
 		internal virtual ColorDialog ColorDialog1 { get; set; }
@@ -376,28 +365,22 @@ namespace WindowsApplication1
 			get { return _btnScreenPick; }
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler value2 = btnScreenPick_Click;
-				bool argold3 = _btnScreenPick != null;
-				if (argold3)
-					_btnScreenPick.Click -= value2;
+				if (_btnScreenPick != null)
+					_btnScreenPick.Click -= btnScreenPick_Click;
 				_btnScreenPick = value;
-				argold3 = _btnScreenPick != null;
-				if (argold3)
-					_btnScreenPick.Click += value2;
+				if (_btnScreenPick != null)
+					_btnScreenPick.Click += btnScreenPick_Click;
 			}
 		}
 		internal virtual Timer Timer1 {
 			get { return _Timer1; }
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler value2 = Timer1_Tick;
-				bool argold3 = _Timer1 != null;
-				if (argold3)
-					_Timer1.Tick -= value2;
+				if (_Timer1 != null)
+					_Timer1.Tick -= Timer1_Tick;
 				_Timer1 = value;
-				argold3 = _Timer1 != null;
-				if (argold3)
-					_Timer1.Tick += value2;
+				if (_Timer1 != null)
+					_Timer1.Tick += Timer1_Tick;
 			}
 		}
 
