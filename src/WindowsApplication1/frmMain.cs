@@ -515,7 +515,6 @@ namespace WindowsApplication1
 			ProjectData.ClearProjectError();
 			try
 			{
-				bool ColorisationComplete = false;
 				// Set The Sample Colours
 				lblSample.ForeColor = SelectedColour;
 				picSample.BackColor = SelectedColour;
@@ -537,17 +536,15 @@ namespace WindowsApplication1
 				else
 					txtKnownColour.Text = "\x2571";
 
-				ColorisationComplete = true;
-				return ColorisationComplete;
+				return true;
 			}
 			catch (System.Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
 				// Error
 				Interaction.MsgBox("Error Initialising Form...\r\rError :" + Conversion.ErrorToString(), MsgBoxStyle.Critical, "Error");
-				bool FillColourDetails = false;
 				ProjectData.ClearProjectError();
-				return FillColourDetails;
+				return false;
 			}
 
 		}
@@ -582,11 +579,9 @@ namespace WindowsApplication1
 			// the pick.
 			if (Control.MouseButtons == MouseButtons.Left)
 			{
-				Bitmap bmScreen = default(Bitmap);
-				Point CursorLocation = default(Point);
 				// Get The Current Cursor
-				CursorLocation = Cursor.Position;
-				bmScreen = new Bitmap(1, 1);
+				Point CursorLocation = Cursor.Position;
+				Bitmap bmScreen = new Bitmap(1, 1);
 				Graphics g = Graphics.FromImage(bmScreen);
 				// Copies the single screen pixel under the cursor to pixel (0,0) of the 1x1
 				// bitmap.
