@@ -21,8 +21,8 @@ Public Class Form1
     Dim panelwidth As Integer = 192
     Dim panelheight As Integer = 18
     Dim space As Integer = 0
-    Dim fnt1 As New Font("Arial", 10)
-    Dim fnt2 As New Font("Lucida Sans Typewriter", 10)
+    Dim nameFont As New Font("Arial", 10)
+    Dim codeFont As New Font("Lucida Sans Typewriter", 10)
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -653,24 +653,24 @@ Public Class Form1
     ''' and c the x coordinate, and these parameters shadow the fields of the same names.
     ''' </summary>
     Private Sub panel(ByVal g As Graphics, ByVal h As Integer, ByVal c As Integer, ByVal cp As ColourPanel)
-        Dim string1 As SolidBrush
+        Dim textBrush As SolidBrush
         ' Text switches to white below brightness 0.55. Gray (128,128,128) has brightness (128 +
         ' 128) / 510, about 0.50, and gets white text. Silver (192,192,192) gives about 0.75 and
         ' gets black.
         If (cp.brush.Color.GetBrightness < 0.55) Then
-            string1 = Brushes.White
+            textBrush = Brushes.White
         Else
-            string1 = Brushes.Black
+            textBrush = Brushes.Black
         End If
         g.FillRectangle(cp.brush, c, h, panelwidth, panelheight)
-        g.DrawString(cp.name, fnt1, string1, c, h)
+        g.DrawString(cp.name, nameFont, textBrush, c, h)
         ' The mask drops the alpha byte so only RGB is shown. Blue, ARGB FF0000FF, prints as
         ' 0000FF.
-        Dim myint As Integer = cp.brush.Color.ToArgb And &HFFFFFF
+        Dim rgbValue As Integer = cp.brush.Color.ToArgb And &HFFFFFF
         ' X6 pads with leading zeros, so Black prints 000000 rather than 0. The code starts 60
         ' pixels in from the swatch's right edge, and the monospaced font keeps every six-digit
         ' code the same width.
-        g.DrawString(myint.ToString("X6"), fnt2, string1, c + panelwidth - 60, h)
+        g.DrawString(rgbValue.ToString("X6"), codeFont, textBrush, c + panelwidth - 60, h)
     End Sub
 
     ''' <summary>
