@@ -678,7 +678,6 @@ Public Class Form1
     ''' leaves pointer unchanged but still repaints.
     ''' </summary>
     Private Sub sort(ByVal type)
-        Dim a As Double, b As Double
         Select Case (type)
             Case "alphabetic"
 
